@@ -33,6 +33,14 @@ Partial Class Contacts
     Friend WithEvents llPostcode As System.Windows.Forms.LinkLabel
     Friend WithEvents tmrUpdateStartup As System.Windows.Forms.Timer
 
+    Public Enum enumNotePriority
+        low
+        medium
+        high
+        highest
+        Normal
+    End Enum
+
     Dim m_activateflash As Integer = 0
     Dim m_reload As Boolean = False
     ''' <summary>

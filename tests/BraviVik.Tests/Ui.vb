@@ -1,0 +1,128 @@
+Imports System.Threading
+Imports Mono.Data.Sqlite
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs the program's windows as a user would: starts the main window through the program's own
+''' default instance, and answers the modal windows it opens (message boxes, dialogs) from a
+''' script of answers, keeping the title of each one it saw.
+''' </summary>
+Public Class Ui
+    Implements IDisposable
+
+    Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "bravivik-" & Guid.NewGuid().ToString("N"))
+    Public ReadOnly Seen As New List(Of String)
+    Private ReadOnly m_answers As New List(Of KeyValuePair(Of String, Action(Of Form)))
+    Private WithEvents m_timer As New System.Windows.Forms.Timer With {.Interval = 50}
+
+    Public Sub New()
+        Directory.CreateDirectory(Folder)
+        Global.BraviVik.My.MySettings.Default.Reset()
+        ContactID = ""
+        m_timer.Start()
+    End Sub
+
+    ''' <summary>The next modal window whose title holds this text gets this answer.</summary>
+    Public Sub Answer(ByVal title As String, ByVal result As DialogResult)
+        Answer(title, Sub(f) f.DialogResult = result)
+    End Sub
+
+    Public Sub Answer(ByVal title As String, ByVal act As Action(Of Form))
+        m_answers.Add(New KeyValuePair(Of String, Action(Of Form))(title, act))
+    End Sub
+
+    ''' <summary>Answers a file dialog by typing the path and pressing its accept button.</summary>
+    Public Sub AnswerFile(ByVal title As String, ByVal fileName As String)
+        Answer(title, Sub(f)
+                          Dim all As New List(Of Control)
+                          Collect(f, all)
+                          all.Find(Function(c) TypeOf c Is ComboBox).Text = fileName
+                          CType(all.Find(Function(c) TypeOf c Is Button AndAlso (c.Text.Contains("Open") Or c.Text.Contains("Save") Or c.Text = "OK")), Button).PerformClick()
+                      End Sub)
+    End Sub
+
+    Private Shared Sub Collect(ByVal parent As Control, ByVal all As List(Of Control))
+        For Each c As Control In parent.Controls
+            all.Add(c)
+            Collect(c, all)
+        Next
+    End Sub
+
+    Private Sub m_timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_timer.Tick
+        For Each f As Form In Application.OpenForms
+            If Not f.Visible OrElse Not f.Modal OrElse Seen.Count > 0 AndAlso ReferenceEquals(f.Tag, Me) Then Continue For
+            f.Tag = Me
+            Seen.Add(f.Text)
+            Dim i As Integer = m_answers.FindIndex(Function(a) f.Text.Contains(a.Key))
+            If i >= 0 Then
+                Dim act As Action(Of Form) = m_answers(i).Value
+                m_answers.RemoveAt(i)
+                act(f)
+            Else
+                ' Unscripted: the registration notice and any other window are closed.
+                f.DialogResult = DialogResult.Cancel
+            End If
+            Exit For
+        Next
+    End Sub
+
+    ''' <summary>Lets the windows run for a while.</summary>
+    Public Shared Sub Pump(Optional ByVal milliseconds As Integer = 300)
+        Dim until As Date = Date.Now.AddMilliseconds(milliseconds)
+        Do
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop While Date.Now < until
+    End Sub
+
+    ''' <summary>An empty database made from the program's schema.</summary>
+    Public Function NewDatabase(Optional ByVal name As String = "BraviVik.mdb") As String
+        Dim file As String = Path.Combine(Folder, name)
+        Using cn As New SqliteConnection("Data Source=" & file)
+            cn.Open()
+            Using cmd As New SqliteCommand(System.IO.File.ReadAllText(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "BraviVik.sql")), cn)
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        Return file
+    End Function
+
+    Public Shared ReadOnly Property CfgFile As String
+        Get
+            Return Path.Combine(Program.Application.Info.DirectoryPath, "BraviVik.cfg")
+        End Get
+    End Property
+
+    ''' <summary>Starts the main window on the given database, as the program does at start.</summary>
+    Public Function Start(ByVal database As String) As Contacts
+        System.IO.File.WriteAllText(CfgFile, database)
+        Dim main As Contacts = Program.Forms.Contacts
+        main.Show()
+        Pump(1500)
+        Return main
+    End Function
+
+    ''' <summary>Runs SQL on a database file and gives the first column of the first row.</summary>
+    Public Shared Function Query(ByVal database As String, ByVal sql As String) As Object
+        Using cn As New SqliteConnection("Data Source=" & database)
+            cn.Open()
+            Using cmd As New SqliteCommand(sql, cn)
+                Return cmd.ExecuteScalar()
+            End Using
+        End Using
+    End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_timer.Stop()
+        For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form))
+            f.Dispose()
+        Next
+        If cnn1 IsNot Nothing Then cnn1.Close()
+        If System.IO.File.Exists(CfgFile) Then System.IO.File.Delete(CfgFile)
+        Try
+            Directory.Delete(Folder, True)
+        Catch
+        End Try
+    End Sub
+End Class
