@@ -109,6 +109,8 @@ Partial Public Class Contacts
         End If
         Me.Size = New Size(wid, hgt)
         Me.Location = New Point(left, top)
+        ' The place is set here, so the start position must not move the window again once loaded.
+        Me.StartPosition = FormStartPosition.Manual
 
         ssStatus.Text = ""
 

@@ -37,8 +37,9 @@ Public Class Ui
         Answer(title, Sub(f)
                           Dim all As New List(Of Control)
                           Collect(f, all)
-                          all.Find(Function(c) TypeOf c Is ComboBox).Text = fileName
-                          CType(all.Find(Function(c) TypeOf c Is Button AndAlso (c.Text.Contains("Open") Or c.Text.Contains("Save") Or c.Text = "OK")), Button).PerformClick()
+                          all.Find(Function(c) TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
+                          Dim accept() As String = {"Open", "Save", "OK"}
+                          CType(all.Find(Function(c) TypeOf c Is Button AndAlso accept.Contains(c.Text.Replace("&", ""))), Button).PerformClick()
                       End Sub)
     End Sub
 
@@ -58,7 +59,12 @@ Public Class Ui
             If i >= 0 Then
                 Dim act As Action(Of Form) = m_answers(i).Value
                 m_answers.RemoveAt(i)
-                act(f)
+                Try
+                    act(f)
+                Catch ex As Exception
+                    Seen.Add("answer failed: " & ex.Message)
+                    f.DialogResult = DialogResult.Cancel
+                End Try
             Else
                 ' Unscripted: the registration notice and any other window are closed.
                 f.DialogResult = DialogResult.Cancel
@@ -102,6 +108,11 @@ Public Class Ui
         Pump(1500)
         Return main
     End Function
+
+    ''' <summary>Points the program's connection (the OleDb stand-in, by reflection: the test project sees two OleDb types) at a database.</summary>
+    Public Shared Sub Connect(ByVal database As String)
+        cnn1 = Activator.CreateInstance(GetType(Contacts).Assembly.GetType("System.Data.OleDb.OleDbConnection"), "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & database & ";User Id=;Password=;")
+    End Sub
 
     ''' <summary>Runs SQL on a database file and gives the first column of the first row.</summary>
     Public Shared Function Query(ByVal database As String, ByVal sql As String) As Object
