@@ -22,7 +22,7 @@ Partial Public Class Contacts
 #End Region
 
 #Region "Form"
-    Private Sub Contacts_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragDrop
+    Private Sub Contacts_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragDrop, lvDocuments.DragDrop
         Dim s() As String
         ' For a file drop, the data is an array of the dropped file paths.
         s = e.Data.GetData(DataFormats.FileDrop)
@@ -33,7 +33,7 @@ Partial Public Class Contacts
         End If
     End Sub
 
-    Private Sub Contacts_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragEnter
+    Private Sub Contacts_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragEnter, lvDocuments.DragEnter
         ' Only file drops get an effect. Other data keeps the effect None, so DragDrop is not
         ' raised for it.
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
@@ -138,7 +138,6 @@ Partial Public Class Contacts
         ' prompts appear.
         Application.DoEvents()
         g_strDBLocation = GetDBLocation()
-        DocFolder = DBFolder & "\Files\"
 
         If g_strDBLocation = "" Then
             Dim result As System.Windows.Forms.DialogResult
@@ -164,6 +163,8 @@ Partial Public Class Contacts
                 g_strDBLocation & _
                 ";User Id=;Password=;")
         End If
+        ' Set once the database is known, a first start's choice included.
+        DocFolder = DBFolder & "\Files\"
 
         Dim sVersion As String = DBGetVersionNo()
         ' Versions "999" and "1" are accepted here. Any other version lets the user choose whether
@@ -252,6 +253,18 @@ Partial Public Class Contacts
 
         ChangeDatabase = True
     End Function
+
+    ''' <summary>
+    ''' Runs once, ten seconds after the window is shown, and saves what FormClosing saves, so the
+    ''' next start comes back here even when this run does not close normally.
+    ''' </summary>
+    Private Sub tmrUpdateStartup_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrUpdateStartup.Tick
+        tmrUpdateStartup.Stop()
+        My.Settings.FormLocation = Me.Location
+        My.Settings.FormSize = Me.Size
+        My.Settings.LastContactID = ContactID
+        My.Settings.Save()
+    End Sub
 
     Private Sub tmrSearch_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tmrSearch.Tick
         ' Stopping first means each start of the timer leads to only one reload.

@@ -59,6 +59,40 @@ Partial Public Class Contacts
     frm.ShowDialog()
   End Sub
 
+  Private Sub PictureBox1_Click(sender As Object, e As EventArgs) Handles PictureBox1.Click
+    llRalroliaMe_LinkClicked(sender, Nothing)
+  End Sub
+
+  Private Sub pbMail1_Click(sender As Object, e As EventArgs) Handles pbMail1.Click
+    OpenLink("mailto:" & Trim(tb1stBusinessEmail.Text))
+  End Sub
+
+  Private Sub pbMail3_Click(sender As Object, e As EventArgs) Handles pbMail3.Click
+    OpenLink("mailto:" & Trim(tbHomeEmail.Text))
+  End Sub
+
+  Private Sub pbWeb_Click(sender As Object, e As EventArgs) Handles pbWeb.Click
+    Dim page As String = Trim(tbWebPage.Text)
+    ' A page typed without its scheme, such as www.example.com, is a web address.
+    If Not page.Contains("://") Then page = "http://" & page
+    OpenLink(page)
+  End Sub
+
+  Private Sub llPostcode_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles llPostcode.LinkClicked
+    OpenLink("https://www.openstreetmap.org/search?query=" & Uri.EscapeDataString(Trim(tbBusinessPostcode.Text)))
+  End Sub
+
+  ''' <summary>
+  ''' Opens a mail or web address with the program the system gives it; a failure is reported.
+  ''' </summary>
+  Private Sub OpenLink(ByVal target As String)
+    Try
+      System.Diagnostics.Process.Start(target)
+    Catch ex As Exception
+      MessageBox.Show("Unable to open " & target, "Failure to open link", MessageBoxButtons.OK)
+    End Try
+  End Sub
+
   Private Sub lvContacts_Click(sender As Object, e As EventArgs) Handles lvContacts.Click
     lvContacts_SelectionChanged()
   End Sub
@@ -183,6 +217,8 @@ Partial Public Class Contacts
     OldSortOrder = My.Settings.SortOrder
     Dim frm As New frmMenu
     frm.ShowDialog()
+    ' The menu may have selected or moved the database, and its documents with it.
+    DocFolder = DBFolder & "\Files\"
     ' Reloaded after the menu closes, because the user field labels may have changed there.
     LoadUserFields()
     If ContactID = "" Or OldSortOrder <> My.Settings.SortOrder Then LoadSearchContacts()

@@ -485,7 +485,7 @@ Partial Public Class Contacts
 
     End Sub
 
-    Private Sub OpenToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem1.Click
+    Private Sub OpenToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenToolStripMenuItem1.Click, lvDocuments.DoubleClick
 
         Dim arFiles As New ArrayList
 
@@ -503,6 +503,16 @@ Partial Public Class Contacts
 
         ' Only documents that started are passed on.
         RaiseEvent Files_Opened(arFiles)
+
+    End Sub
+
+    Private Sub lvDocuments_SelectedIndexChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles lvDocuments.SelectedIndexChanged
+
+        ' Deleting and opening need a selected document.
+        Dim selected As Boolean = lvDocuments.SelectedItems.Count > 0
+        btnFileDel.Enabled = selected
+        OpenToolStripMenuItem1.Enabled = selected
+        DeleteToolStripMenuItem.Enabled = selected
 
     End Sub
 

@@ -114,6 +114,25 @@ Public Class Ui
         cnn1 = Activator.CreateInstance(GetType(Contacts).Assembly.GetType("System.Data.OleDb.OleDbConnection"), "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" & database & ";User Id=;Password=;")
     End Sub
 
+    ''' <summary>Raises a control's event as Windows Forms does, through its On... method.</summary>
+    Public Shared Sub Raise(ByVal target As Object, ByVal method As String, ByVal e As EventArgs)
+        target.GetType().GetMethod(method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).Invoke(target, New Object() {e})
+        Pump()
+    End Sub
+
+    ''' <summary>Selects the list item with this text, as a click on it does.</summary>
+    Public Shared Sub ClickItem(ByVal list As ListView, ByVal text As String)
+        list.SelectedItems.Clear()
+        For Each item As ListViewItem In list.Items
+            If item.Text = text Then item.Selected = True
+        Next
+        Raise(list, "OnClick", EventArgs.Empty)
+    End Sub
+
+    Public Shared Function Texts(ByVal list As ListView, Optional ByVal column As Integer = 0) As String()
+        Return list.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(column).Text).ToArray()
+    End Function
+
     ''' <summary>Runs SQL on a database file and gives the first column of the first row.</summary>
     Public Shared Function Query(ByVal database As String, ByVal sql As String) As Object
         Using cn As New SqliteConnection("Data Source=" & database)
