@@ -227,11 +227,11 @@ Public Class frmImport
             ' it.
             cb0.Items.Add(New BSComboType("", ""))
 
-            Dim iIndexFieldRef As Integer = 0
+            ' An exact Outlook heading wins; else the first database name that contains the heading.
+            Dim iIndexFieldRef As Integer = Array.IndexOf(g_strOutlookNames, lb0.Text)
             For j As Integer = 0 To UBound(g_strDBFields)
                 cb0.Size = New System.Drawing.Size(200, 20)
                 cb0.Items.Add(New BSComboType(g_strDBFields(j), g_strDBNames(j)))
-                iIndexFieldRef = Array.IndexOf(g_strOutlookNames, lb0.Text)
                 If iIndexFieldRef = -1 Then 'Couldn't find outlook name so look for close match with TEAM contacts mapping
                     If g_strDBNames(j).ToString.Contains(lb0.Text) = True Then
                         iIndexFieldRef = j

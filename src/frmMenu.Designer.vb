@@ -32,6 +32,7 @@ Partial Class frmMenu
         Me.lbUser2 = New Telerik.WinControls.UI.RadLabel
         Me.lbUser1 = New Telerik.WinControls.UI.RadLabel
         Me.btnExport = New Telerik.WinControls.UI.RadButton
+        Me.btnImport = New Telerik.WinControls.UI.RadButton
         Me.btnChangeDatabase = New Telerik.WinControls.UI.RadButton
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog
         Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog
@@ -59,6 +60,7 @@ Partial Class frmMenu
         CType(Me.lbUser2, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.lbUser1, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.btnExport, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.btnImport, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.btnChangeDatabase, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.btnClearAll, System.ComponentModel.ISupportInitialize).BeginInit()
         CType(Me.btnBackUpDatabase, System.ComponentModel.ISupportInitialize).BeginInit()
@@ -167,6 +169,14 @@ Partial Class frmMenu
         Me.btnExport.Text = "Export All Contacts"
         Me.btnExport.TextWrap = True
         '
+        'btnImport
+        '
+        Me.btnImport.Location = New System.Drawing.Point(293, 73)
+        Me.btnImport.Name = "btnImport"
+        Me.btnImport.Size = New System.Drawing.Size(94, 23)
+        Me.btnImport.TabIndex = 521
+        Me.btnImport.Text = "Import Contacts"
+        '
         'btnChangeDatabase
         '
         Me.btnChangeDatabase.ForeColor = System.Drawing.Color.Gray
@@ -270,6 +280,7 @@ Partial Class frmMenu
         Me.GroupBox2.Controls.Add(Me.btnBackUpDatabase)
         Me.GroupBox2.Controls.Add(Me.btnChangeDatabase)
         Me.GroupBox2.Controls.Add(Me.btnExport)
+        Me.GroupBox2.Controls.Add(Me.btnImport)
         Me.GroupBox2.Controls.Add(Me.LinkLabel1)
         Me.GroupBox2.Controls.Add(Me.btnClearAll)
         Me.GroupBox2.Location = New System.Drawing.Point(12, 146)
@@ -380,6 +391,7 @@ Partial Class frmMenu
         CType(Me.lbUser2, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.lbUser1, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.btnExport, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.btnImport, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.btnChangeDatabase, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.btnClearAll, System.ComponentModel.ISupportInitialize).EndInit()
         CType(Me.btnBackUpDatabase, System.ComponentModel.ISupportInitialize).EndInit()
@@ -403,6 +415,7 @@ Partial Class frmMenu
     Friend WithEvents lbUser1 As Telerik.WinControls.UI.RadLabel
     Friend WithEvents btnUpdateUserFields As Telerik.WinControls.UI.RadButton
     Friend WithEvents btnExport As Telerik.WinControls.UI.RadButton
+    Friend WithEvents btnImport As Telerik.WinControls.UI.RadButton
     Friend WithEvents btnChangeDatabase As Telerik.WinControls.UI.RadButton
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
     Friend WithEvents btnResetUserFields As Telerik.WinControls.UI.RadButton

@@ -248,6 +248,33 @@ Public Class frmMenu
     End Sub
 
     ''' <summary>
+    ''' Opens the CSV import with the five user field names. After an import that added records,
+    ''' ContactID is cleared so that the main window reloads its list, as after Clear All.
+    ''' </summary>
+    Private Sub btnImport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnImport.Click
+        Dim names(4) As String
+        DBOpen("btnImport_Click")
+        Dim cmd As New Data.OleDb.OleDbCommand("SELECT * FROM UserFields WHERE UFID = 1", cnn1), dr As OleDbDataReader
+        Try
+            dr = cmd.ExecuteReader
+            If dr.Read() Then
+                For i As Integer = 0 To 4
+                    names(i) = Trim(dr(dr.GetOrdinal("UF" & CStr(i + 1))).ToString)
+                Next
+            End If
+            dr.Close()
+        Catch ex As Exception
+            g_Error.DBErrorMsg("Failure to load user fields", cmd.CommandText, ex)
+        Finally
+            DBClose("btnImport_Click")
+        End Try
+
+        Dim frm As New frmImport(names(0), names(1), names(2), names(3), names(4))
+        frm.ShowDialog()
+        If frm.UpdatedDataRecords > 0 Then ContactID = ""
+    End Sub
+
+    ''' <summary>
     ''' Numbers are written as ="value" so a spreadsheet keeps them as text and leading zeros
     ''' survive. For example, 01234567 becomes ="01234567", but 01234 567 has an inner space and
     ''' becomes "01234 567". Anything else is just wrapped in double quotes.
@@ -324,11 +351,10 @@ Public Class frmMenu
 
         ssStatus.Text = "Backing up database files.... Please wait"
         Me.Refresh()
-        For Each file In My.Computer.FileSystem.GetFiles(Contacts.DocFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
-            ' The path relative to DocFolder is kept under Files. For example, DocFolder D:\Docs\
-            ' and file D:\Docs\Acme\quote.pdf give
-            ' <folder>\BraviVik_Backup\Files\Acme\quote.pdf.
-            newFile = fbdBackup.SelectedPath & "\BraviVik_Backup\Files\" & file.Replace(Contacts.DocFolder, "")
+        For Each file In DocumentFiles()
+            ' Each document keeps its contact's folder under Files. For example, DocFolder D:\Docs\
+            ' and file D:\Docs\12\quote.pdf give <folder>\BraviVik_Backup\Files\12\quote.pdf.
+            newFile = fbdBackup.SelectedPath & "\BraviVik_Backup\Files\" & ContactFile(file)
             My.Computer.FileSystem.CopyFile(file, newFile, True)
         Next
 
@@ -342,6 +368,20 @@ Public Class frmMenu
 
 
     End Sub
+
+    ''' <summary>Every document under DocFolder; none while no document has been added.</summary>
+    Private Function DocumentFiles() As ObjectModel.ReadOnlyCollection(Of String)
+        If Not My.Computer.FileSystem.DirectoryExists(Contacts.DocFolder) Then Return New ObjectModel.ReadOnlyCollection(Of String)(New String() {})
+        Return My.Computer.FileSystem.GetFiles(Contacts.DocFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
+    End Function
+
+    ''' <summary>
+    ''' A document's place within DocFolder, &lt;contact id&gt;\&lt;file&gt;, whichever separator the
+    ''' system's paths use.
+    ''' </summary>
+    Private Function ContactFile(ByVal file As String) As String
+        Return My.Computer.FileSystem.GetName(My.Computer.FileSystem.GetParentPath(file)) & "\" & My.Computer.FileSystem.GetName(file)
+    End Function
 
     Private Sub rb_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rb3.CheckedChanged, rb2.CheckedChanged, rb1.CheckedChanged, rb0.CheckedChanged
         Dim thisRb As RadioButton
@@ -390,8 +430,8 @@ Public Class frmMenu
 
         ssStatus.Text = "Moving database files.... Please wait"
         Me.Refresh()
-        For Each file In My.Computer.FileSystem.GetFiles(Contacts.DocFolder, FileIO.SearchOption.SearchAllSubDirectories, "*.*")
-            newFile = fbdBackup.SelectedPath + "\Files\" & file.Replace(Contacts.DocFolder, "")
+        For Each file In DocumentFiles()
+            newFile = fbdBackup.SelectedPath + "\Files\" & ContactFile(file)
             My.Computer.FileSystem.MoveFile(file, newFile, True)
         Next
 

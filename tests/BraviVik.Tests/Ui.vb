@@ -13,7 +13,13 @@ Public Class Ui
 
     Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "bravivik-" & Guid.NewGuid().ToString("N"))
     Public ReadOnly Seen As New List(Of String)
-    Private ReadOnly m_answers As New List(Of KeyValuePair(Of String, Action(Of Form)))
+    Private ReadOnly m_answers As New List(Of Reply)
+
+    Private Class Reply
+        Public Title As String
+        Public Act As Action(Of Form)
+        Public Ready As Func(Of Form, Boolean)
+    End Class
     Private WithEvents m_timer As New System.Windows.Forms.Timer With {.Interval = 50}
 
     Public Sub New()
@@ -28,8 +34,9 @@ Public Class Ui
         Answer(title, Sub(f) f.DialogResult = result)
     End Sub
 
-    Public Sub Answer(ByVal title As String, ByVal act As Action(Of Form))
-        m_answers.Add(New KeyValuePair(Of String, Action(Of Form))(title, act))
+    ''' <summary>The answer waits until the window is ready, e.g. has opened its own dialogs.</summary>
+    Public Sub Answer(ByVal title As String, ByVal act As Action(Of Form), Optional ByVal ready As Func(Of Form, Boolean) = Nothing)
+        m_answers.Add(New Reply With {.Title = title, .Act = act, .Ready = ready})
     End Sub
 
     ''' <summary>Answers a file dialog by typing the path and pressing its accept button.</summary>
@@ -52,19 +59,27 @@ Public Class Ui
 
     Private Sub m_timer_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles m_timer.Tick
         For Each f As Form In Application.OpenForms
-            If Not f.Visible OrElse Not f.Modal OrElse Seen.Count > 0 AndAlso ReferenceEquals(f.Tag, Me) Then Continue For
+            If Not f.Visible OrElse Not f.Modal OrElse ReferenceEquals(f.Tag, Me) Then Continue For
+            Dim i As Integer = m_answers.FindIndex(Function(a) f.Text.Contains(a.Title))
+            If i >= 0 AndAlso m_answers(i).Ready IsNot Nothing AndAlso Not m_answers(i).Ready(f) Then Continue For
             f.Tag = Me
             Seen.Add(f.Text)
-            Dim i As Integer = m_answers.FindIndex(Function(a) f.Text.Contains(a.Key))
+            ' A message box keeps its message in a field of Mono's own.
+            Dim message As Reflection.FieldInfo = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic)
+            If message IsNot Nothing Then Seen.Add(CStr(message.GetValue(f)))
             If i >= 0 Then
-                Dim act As Action(Of Form) = m_answers(i).Value
+                Dim act As Action(Of Form) = m_answers(i).Act
                 m_answers.RemoveAt(i)
-                Try
-                    act(f)
-                Catch ex As Exception
-                    Seen.Add("answer failed: " & ex.Message)
-                    f.DialogResult = DialogResult.Cancel
-                End Try
+                ' Run from the window's own loop, not inside the tick: the timer does not tick again
+                ' while its handler runs, and the answer may open more windows to answer.
+                f.BeginInvoke(New Action(Sub()
+                                             Try
+                                                 act(f)
+                                             Catch ex As Exception
+                                                 Seen.Add("answer failed: " & ex.ToString)
+                                                 f.DialogResult = DialogResult.Cancel
+                                             End Try
+                                         End Sub))
             Else
                 ' Unscripted: the registration notice and any other window are closed.
                 f.DialogResult = DialogResult.Cancel
