@@ -52,6 +52,12 @@ Namespace Global.Telerik.WinControls.UI
 
         Public ReadOnly Property RootElement As New RootRadElement
 
+        ''' <summary>
+        ''' The designers' coordinates are the layout as shown: their AutoScaleDimensions (6, 13) do
+        ''' not match the forms' 9 pt font, so the form is not rescaled for its font.
+        ''' </summary>
+        Public Shadows Property AutoScaleMode As AutoScaleMode
+
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 
