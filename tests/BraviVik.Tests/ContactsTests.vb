@@ -258,16 +258,25 @@ Public Class ContactsTests
     Public Sub LinksShowOnlyForTheirFieldsAndTheLogoOpensTheAboutBox()
         Using ui As New Ui
             Dim db As String = ThreeContacts(ui)
-            Ui.Query(db, "UPDATE Contacts SET CHomeEmail = 'grace@home.example', CWebPage = 'www.navy.example', CBusinessPostcode = 'AB12' WHERE CFirstName = 'Grace'")
+            Ui.Query(db, "UPDATE Contacts SET CHomeEmail = 'grace@home.example', CWebPage = 'www.navy.example', CBusinessPostcode = 'SW1A 1AA' WHERE CFirstName = 'Grace'")
             Settings.SortOrder = "1"
             Dim main As Contacts = ui.Start(db)
             Ui.ClickItem(main.lvContacts, "Grace")
             Assert.True(main.pbMail3.Visible)
             Assert.True(main.pbWeb.Visible)
             Assert.False(main.pbMail1.Visible)
-            Assert.False(main.llPostcode.Enabled)
-            main.tbBusinessPostcode.Text = "AB12 3CD"
-            Assert.False(main.llPostcode.Enabled)
+            Assert.True(main.llPostcode.Enabled)
+
+            ' This machine's Mono hands no address on, so each click reports the address it built.
+            ui.Answer("Failure to open link", DialogResult.OK)
+            ui.Answer("Failure to open link", DialogResult.OK)
+            ui.Answer("Failure to open link", DialogResult.OK)
+            Ui.Raise(main.pbMail3, "OnClick", EventArgs.Empty)
+            Ui.Raise(main.pbWeb, "OnClick", EventArgs.Empty)
+            Ui.Raise(main.llPostcode, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(main.llPostcode.Links(0)))
+            Assert.Contains("Unable to open mailto:grace@home.example", ui.Seen)
+            Assert.Contains("Unable to open http://www.navy.example", ui.Seen)
+            Assert.Contains("Unable to open https://www.openstreetmap.org/search?query=SW1A%201AA", ui.Seen)
 
             ui.Answer("About", DialogResult.OK)
             Ui.Raise(main.PictureBox1, "OnClick", EventArgs.Empty)

@@ -108,17 +108,21 @@ Public Class MenuTests
     Public Sub BackupCopiesTheDatabaseAndDocumentsAndRemembersTheFolder()
         Using ui As New Ui
             Dim main As Contacts = ui.Start(TwoContacts(ui))
-            Dim id As String = WithDocument(ui, main)
             Dim dest As String = Path.Combine(ui.Folder, "backups")
             Directory.CreateDirectory(dest)
             Settings.backupfolder = dest
-            ui.Answer("Backup Complete", DialogResult.OK)
-            UseMenu(ui, main, Sub(menu)
-                                  ui.Answer("", Sub(f) CType(f.AcceptButton, Button).PerformClick())
-                                  menu.btnBackUpDatabase.PerformClick()
-                              End Sub)
+            Dim backup As Action(Of frmMenu) = Sub(menu)
+                                                   ui.Answer("", Sub(f) CType(f.AcceptButton, Button).PerformClick())
+                                                   ui.Answer("Backup Complete", DialogResult.OK)
+                                                   menu.btnBackUpDatabase.PerformClick()
+                                               End Sub
+            ' A database with no documents yet has no Files folder.
+            UseMenu(ui, main, backup)
             Assert.Contains("Backup Complete", ui.Seen)
             Assert.Equal(2L, Ui.Query(Path.Combine(dest, "BraviVik_Backup", "BraviVik.mdb"), "SELECT COUNT(*) FROM Contacts"))
+
+            Dim id As String = WithDocument(ui, main)
+            UseMenu(ui, main, backup)
             Assert.Equal("letter", File.ReadAllText(Path.Combine(dest, "BraviVik_Backup", "Files", id, "letter.txt")))
             Assert.Equal(dest, Settings.backupfolder)
         End Using
