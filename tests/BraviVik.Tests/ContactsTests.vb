@@ -2,8 +2,6 @@ Imports System.Drawing
 
 Public Class ContactsTests
 
-    Private Shared ReadOnly Settings As Global.BraviVik.My.MySettings = Global.BraviVik.My.MySettings.Default
-
     Private Shared Function ThreeContacts(ByVal ui As Ui) As String
         Dim db As String = ui.NewDatabase()
         Ui.Query(db, "INSERT INTO Contacts (CFirstName, CLastName, CCompany) VALUES ('Grace', 'Hopper', 'Navy'), ('Ada', 'Lovelace', 'Engines'), ('Alan', 'Turing', 'Bletchley')")
@@ -14,7 +12,7 @@ Public Class ContactsTests
     Public Sub FindListsInTheSavedOrderNarrowsOnceTypingPausesAndSortsByAColumn()
         Using ui As New Ui
             Dim db As String = ThreeContacts(ui)
-            Settings.SortOrder = "2"
+            Ui.Settings.SortOrder = "2"
             Dim main As Contacts = ui.Start(db)
             Assert.Equal({"Company", "Last Name", "First Name"}, main.lvContacts.Columns.Cast(Of ColumnHeader).Select(Function(c) c.Text).ToArray())
             Assert.Equal({"Engines", "Bletchley", "Navy"}, Ui.Texts(main.lvContacts))
@@ -38,7 +36,7 @@ Public Class ContactsTests
             Dim db As String = ThreeContacts(ui)
             Dim firsts() As String = {"Last Name", "First Name", "Company", "Company"}
             For order As Integer = 0 To 3
-                Settings.SortOrder = order.ToString
+                Ui.Settings.SortOrder = order.ToString
                 Dim main As Contacts = ui.Start(db)
                 Assert.Equal(firsts(order), main.lvContacts.Columns(0).Text)
                 main.Close()
@@ -56,7 +54,7 @@ Public Class ContactsTests
             Ui.Query(db, "UPDATE UserFields SET UF1 = 'Birthday'")
             Directory.CreateDirectory(Path.Combine(ui.Folder, "Files", "2"))
             File.WriteAllText(Path.Combine(ui.Folder, "Files", "2", "cv.txt"), "cv")
-            Settings.SortOrder = "1"
+            Ui.Settings.SortOrder = "1"
             Dim main As Contacts = ui.Start(db)
             Ui.ClickItem(main.lvContacts, "Grace")
             Assert.False(main.pbMail1.Visible)
@@ -82,7 +80,7 @@ Public Class ContactsTests
     Public Sub AddUpdateAndDeleteAContact()
         Using ui As New Ui
             Dim db As String = ThreeContacts(ui)
-            Settings.SortOrder = "1"
+            Ui.Settings.SortOrder = "1"
             Dim main As Contacts = ui.Start(db)
             main.btnAdd.PerformClick()
             Assert.Equal("", main.tbFirstName.Text)
@@ -123,7 +121,7 @@ Public Class ContactsTests
     Public Sub ChangesAreNotLostWhenLeavingAddingOrClosing()
         Using ui As New Ui
             Dim db As String = ThreeContacts(ui)
-            Settings.SortOrder = "1"
+            Ui.Settings.SortOrder = "1"
             Dim main As Contacts = ui.Start(db)
             main.tbJobTitle.Text = "Countess"
 
@@ -206,8 +204,8 @@ Public Class ContactsTests
             Assert.Equal("letter", File.ReadAllText(Path.Combine(folder, "letter.txt")))
             Assert.Equal(1L, Ui.Query(db, "SELECT COUNT(*) FROM Notes WHERE NDetail = 'File added: letter.txt' AND NCID = " & ContactID))
 
-            Ui.Raise(main, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {photo}), 0, 0, 0, DragDropEffects.All, DragDropEffects.All))
-            Dim enter As New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {plan}), 0, 0, 0, DragDropEffects.All, DragDropEffects.None)
+            Ui.Raise(main, "OnDragDrop", Ui.FileDrop(photo))
+            Dim enter As DragEventArgs = Ui.FileDrop(plan)
             Ui.Raise(main.lvDocuments, "OnDragEnter", enter)
             Assert.Equal(DragDropEffects.All, enter.Effect)
             Ui.Raise(main.lvDocuments, "OnDragDrop", enter)
@@ -259,7 +257,7 @@ Public Class ContactsTests
         Using ui As New Ui
             Dim db As String = ThreeContacts(ui)
             Ui.Query(db, "UPDATE Contacts SET CHomeEmail = 'grace@home.example', CWebPage = 'www.navy.example', CBusinessPostcode = 'SW1A 1AA' WHERE CFirstName = 'Grace'")
-            Settings.SortOrder = "1"
+            Ui.Settings.SortOrder = "1"
             Dim main As Contacts = ui.Start(db)
             Ui.ClickItem(main.lvContacts, "Grace")
             Assert.True(main.pbMail3.Visible)
@@ -293,9 +291,9 @@ Public Class ContactsTests
             main.tmrUpdateStartup.Interval = 100
             Ui.Pump(500)
             Assert.False(main.tmrUpdateStartup.Enabled)
-            Assert.Equal(ContactID, Settings.LastContactID)
-            Assert.Equal(main.Location, Settings.FormLocation)
-            Assert.Equal(main.Size, Settings.FormSize)
+            Assert.Equal(ContactID, Ui.Settings.LastContactID)
+            Assert.Equal(main.Location, Ui.Settings.FormLocation)
+            Assert.Equal(main.Size, Ui.Settings.FormSize)
         End Using
     End Sub
 

@@ -1,7 +1,5 @@
 Public Class MenuTests
 
-    Private Shared ReadOnly Settings As Global.BraviVik.My.MySettings = Global.BraviVik.My.MySettings.Default
-
     Private Shared Function TwoContacts(ByVal ui As Ui) As String
         Dim db As String = ui.NewDatabase()
         Ui.Query(db, "INSERT INTO Contacts (CFirstName, CLastName, CCompany, CMobileNo, CBusinessPostcode) VALUES ('Ada', 'Lovelace', 'Engines', '01234567', 'AB1 2CD'), ('Grace', 'Hopper', 'Navy', '01234 567', '')")
@@ -49,7 +47,7 @@ Public Class MenuTests
         Using ui As New Ui
             Dim main As Contacts = ui.Start(TwoContacts(ui))
             UseMenu(ui, main, Sub(menu) menu.rb3.Checked = True)
-            Assert.Equal("3", Settings.SortOrder)
+            Assert.Equal("3", Ui.Settings.SortOrder)
             Assert.Equal({"Company", "First Name", "Last Name"}, main.lvContacts.Columns.Cast(Of ColumnHeader).Select(Function(c) c.Text).ToArray())
             Assert.Equal({"Engines", "Navy"}, Ui.Texts(main.lvContacts))
         End Using
@@ -100,7 +98,7 @@ Public Class MenuTests
     Private Shared Function WithDocument(ByVal ui As Ui, ByVal main As Contacts) As String
         Dim doc As String = Path.Combine(ui.Folder, "letter.txt")
         File.WriteAllText(doc, "letter")
-        Ui.Raise(main, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {doc}), 0, 0, 0, DragDropEffects.All, DragDropEffects.All))
+        Ui.Raise(main, "OnDragDrop", Ui.FileDrop(doc))
         Return ContactID
     End Function
 
@@ -110,7 +108,7 @@ Public Class MenuTests
             Dim main As Contacts = ui.Start(TwoContacts(ui))
             Dim dest As String = Path.Combine(ui.Folder, "backups")
             Directory.CreateDirectory(dest)
-            Settings.backupfolder = dest
+            Ui.Settings.backupfolder = dest
             Dim backup As Action(Of frmMenu) = Sub(menu)
                                                    ui.Answer("", Sub(f) CType(f.AcceptButton, Button).PerformClick())
                                                    ui.Answer("Backup Complete", DialogResult.OK)
@@ -124,7 +122,7 @@ Public Class MenuTests
             Dim id As String = WithDocument(ui, main)
             UseMenu(ui, main, backup)
             Assert.Equal("letter", File.ReadAllText(Path.Combine(dest, "BraviVik_Backup", "Files", id, "letter.txt")))
-            Assert.Equal(dest, Settings.backupfolder)
+            Assert.Equal(dest, Ui.Settings.backupfolder)
         End Using
     End Sub
 
@@ -152,7 +150,7 @@ Public Class MenuTests
 
             Dim card As String = Path.Combine(ui.Folder, "card.txt")
             File.WriteAllText(card, "card")
-            Ui.Raise(main, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {card}), 0, 0, 0, DragDropEffects.All, DragDropEffects.All))
+            Ui.Raise(main, "OnDragDrop", Ui.FileDrop(card))
             Assert.True(File.Exists(Path.Combine(dest, "Files", ContactID, "card.txt")))
         End Using
     End Sub

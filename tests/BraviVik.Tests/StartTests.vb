@@ -46,7 +46,7 @@ Public Class StartTests
             Assert.Equal("Contact created", main.lvNotes.Items(0).SubItems(1).Text)
             Dim card As String = Path.Combine(ui.Folder, "card.txt")
             File.WriteAllText(card, "card")
-            Ui.Raise(main, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {card}), 0, 0, 0, DragDropEffects.All, DragDropEffects.All))
+            Ui.Raise(main, "OnDragDrop", Ui.FileDrop(card))
             Assert.True(File.Exists(Path.Combine(ui.Folder, "Files", ContactID, "card.txt")))
             main.Location = New Drawing.Point(40, 30)
             Ui.Pump()

@@ -11,6 +11,7 @@ Imports Mono.Data.Sqlite
 Public Class Ui
     Implements IDisposable
 
+    Friend Shared ReadOnly Settings As Global.BraviVik.My.MySettings = Global.BraviVik.My.MySettings.Default
     Public ReadOnly Folder As String = Path.Combine(Path.GetTempPath(), "bravivik-" & Guid.NewGuid().ToString("N"))
     Public ReadOnly Seen As New List(Of String)
     Private ReadOnly m_answers As New List(Of Reply)
@@ -24,7 +25,7 @@ Public Class Ui
 
     Public Sub New()
         Directory.CreateDirectory(Folder)
-        Global.BraviVik.My.MySettings.Default.Reset()
+        Settings.Reset()
         ContactID = ""
         m_timer.Start()
     End Sub
@@ -134,6 +135,11 @@ Public Class Ui
         target.GetType().GetMethod(method, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public).Invoke(target, New Object() {e})
         Pump()
     End Sub
+
+    ''' <summary>A drag of one file: the paths in a FileDrop data object.</summary>
+    Public Shared Function FileDrop(ByVal file As String) As DragEventArgs
+        Return New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {file}), 0, 0, 0, DragDropEffects.All, DragDropEffects.None)
+    End Function
 
     ''' <summary>Selects the list item with this text, as a click on it does.</summary>
     Public Shared Sub ClickItem(ByVal list As ListView, ByVal text As String)
