@@ -71,6 +71,20 @@ Namespace Global.Telerik.WinControls.UI
 
         Public ReadOnly Property RootElement As New RootRadElement
 
+        ''' <summary>
+        ''' The lines of a multi-line box end with vbCrLf, as in the Windows text box; Mono's text box
+        ''' gives a typed line break as a lone vbLf.
+        ''' </summary>
+        Public Overrides Property Text() As String
+            Get
+                If Not Multiline Then Return MyBase.Text
+                Return System.Text.RegularExpressions.Regex.Replace(MyBase.Text, "\r?\n", vbCrLf)
+            End Get
+            Set(ByVal value As String)
+                MyBase.Text = value
+            End Set
+        End Property
+
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 
@@ -135,6 +149,9 @@ Namespace Global.Telerik.WinControls.UI
 
         Public Sub New()
             MyBase.New(New Label With {.AutoSize = True})
+            ' The strip does not size the label it hosts: the label takes its whole text each time it is set.
+            AddHandler Control.TextChanged, Sub() Control.Size = Control.PreferredSize
+            ControlAlign = System.Drawing.ContentAlignment.MiddleLeft
         End Sub
 
         Public Property TextWrap As Boolean

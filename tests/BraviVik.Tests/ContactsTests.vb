@@ -93,12 +93,14 @@ Public Class ContactsTests
             Assert.Equal(3L, Ui.Query(db, "SELECT COUNT(*) FROM Contacts"))
 
             main.tbFirstName.Text = "Bob"
-            main.tbBusinessAddress.Text = "1 High St" & vbCrLf & "Leeds" & vbCrLf & vbCrLf
+            ' Lines as typed here: a typed line break is a lone vbLf.
+            main.tbBusinessAddress.Text = "1 High St" & vbLf & "Leeds" & vbLf & vbLf
             main.btnUpdate.PerformClick()
             Ui.Pump()
             Assert.Equal(4, main.lvContacts.Items.Count)
             Assert.Equal("Bob", main.lvContacts.SelectedItems(0).Text)
             Assert.Equal({"Contact created"}, Ui.Texts(main.lvNotes, 1))
+            Assert.Equal("1 High St", Ui.Query(db, "SELECT CBusinessAddress1 FROM Contacts WHERE CFirstName = 'Bob'"))
             Assert.Equal("Leeds", Ui.Query(db, "SELECT CBusinessAddress2 FROM Contacts WHERE CFirstName = 'Bob'"))
             Assert.Equal("", Ui.Query(db, "SELECT CBusinessAddress3 FROM Contacts WHERE CFirstName = 'Bob'"))
 
