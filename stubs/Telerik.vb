@@ -58,6 +58,17 @@ Namespace Global.Telerik.WinControls.UI
         ''' </summary>
         Public Shadows Property AutoScaleMode As AutoScaleMode
 
+        ''' <summary>
+        ''' A form is laid out only on the thread that made its window. When the collector finalizes a
+        ''' form, Mono's Form.Dispose detaches it from its owner and its owned forms (the message boxes
+        ''' shown while it was open) and so lays out a form on the finalizer thread, where measuring
+        ''' the text of a status label that is itself being finalized fails and ends the program.
+        ''' Windows does no such work when it finalizes a form.
+        ''' </summary>
+        Protected Overrides Sub OnLayout(ByVal levent As LayoutEventArgs)
+            If Not InvokeRequired Then MyBase.OnLayout(levent)
+        End Sub
+
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 
