@@ -210,7 +210,7 @@ Partial Public Class Contacts
     End Sub
 
     ''' <summary>
-    ''' Returns False, leaving DBName and DBFolder unchanged, when no file is chosen, the file is
+    ''' Returns False, leaving DBName, DBFolder and cnn1 unchanged, when no file is chosen, the file is
     ''' missing or its version is not "1". On success the path is written to BraviVik.cfg, overwriting
     ''' it, and ContactID is cleared.
     ''' </summary>
@@ -230,6 +230,7 @@ Partial Public Class Contacts
 
         Dim tmpDB As String = DBName
         Dim tmpDBFolder As String = DBFolder
+        Dim tmpConnection As OleDb.OleDbConnection = cnn1
         DBName = OpenFileDialog1.FileName
         DBFolder = My.Computer.FileSystem.GetParentPath(DBName)
         cnn1 = New OleDb.OleDbConnection( _
@@ -243,6 +244,7 @@ Partial Public Class Contacts
             ssStatus.Text = "Database not changed"
             DBName = tmpDB
             DBFolder = tmpDBFolder
+            cnn1 = tmpConnection
             ChangeDatabase = False
             Exit Function
         End If

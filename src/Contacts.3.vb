@@ -307,7 +307,9 @@ Partial Public Class Contacts
     addr = addr.Replace(Chr(13) & Chr(10) & Chr(13) & Chr(10), Chr(13) & Chr(10))
 
     'Make sure consequtive +crlf are only shown once
-    addr = addr.Replace(Chr(13) & Chr(10) & Chr(13) & Chr(10), Chr(13) & Chr(10))
+    While addr.Contains(Chr(13) & Chr(10) & Chr(13) & Chr(10))
+      addr = addr.Replace(Chr(13) & Chr(10) & Chr(13) & Chr(10), Chr(13) & Chr(10))
+    End While
 
     'Remove trailing crlfs
     While addr.EndsWith(Chr(13) & Chr(10))

@@ -81,6 +81,8 @@ Partial Public Class Contacts
 
         Catch ex As Exception
             g_Error.DBErrorMsg("Failure to insert contact record", cmdInsert.CommandText, ex)
+            ' Nothing was saved, so the edits stay flagged as unsaved.
+            Exit Sub
         Finally
             ' The connection is closed whether or not the insert succeeded.
             cnn1.Close()
@@ -134,7 +136,8 @@ Partial Public Class Contacts
                     MessageBox.Show("Contact must have either a 'First Name', 'Last Name' or a 'Company'", "Contact incomplete", MessageBoxButtons.OK, MessageBoxIcon.Information)
                     Exit Sub
                 Else
-                    UpdateContact(ContactID)
+                    ' As on closing, a contact without a record yet is inserted.
+                    If IsNumeric(ContactID) Then UpdateContact(ContactID) Else InsertContact()
                 End If
             End If
         End If
@@ -166,6 +169,9 @@ Partial Public Class Contacts
 
     'Delete a contact
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete.Click
+
+        ' A new contact that has not been saved has no record to delete.
+        If Not IsNumeric(ContactID) Then ssStatus.Text = "Contact not deleted" : Exit Sub
 
         Dim sResults As DialogResult = MessageBox.Show("Are you sure you want to delete this contact:" & vbCrLf & vbCrLf & _
                                               "First Name: " & tbFirstName.Text & vbCrLf & _
@@ -312,7 +318,11 @@ Partial Public Class Contacts
         End If
 
         If Not My.Computer.FileSystem.DirectoryExists(DocFolder) Then
-            My.Computer.FileSystem.CreateDirectory(DocFolder)
+            Try
+                My.Computer.FileSystem.CreateDirectory(DocFolder)
+            Catch ex As Exception
+                ' Tried again and reported by the check of the top level folder below.
+            End Try
         End If
 
         'Save the directory
@@ -423,7 +433,7 @@ Partial Public Class Contacts
         End If
 
         'Check if here are any files to list
-        If My.Computer.FileSystem.DirectoryExists(sFolder) = False Then
+        If My.Computer.FileSystem.GetFiles(sFolder).Count = 0 Then
             RaiseEvent No_Files_In_Folder()
             Exit Sub
         End If

@@ -357,22 +357,26 @@ Public Class frmImport
         g_errorRecs.Clear()
 
         Dim lineCount As Integer = 0 'Decide if header line
-        Using MyReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(csvFile)
-            MyReader.SetDelimiters(New String() {strDelim})
+        Try
+            Using MyReader As New Microsoft.VisualBasic.FileIO.TextFieldParser(csvFile)
+                MyReader.SetDelimiters(New String() {strDelim})
 
-            Do While Not MyReader.EndOfData
-                fields = MyReader.ReadFields()
-                lineCount += 1
-                ' The first parsed line is the header, matching what CountRecords takes off.
-                If lineCount = 1 Then
-                    'Do not load header line
-                Else
-                    UpdateDB(fields)
-                End If
-            Loop
-        End Using
+                Do While Not MyReader.EndOfData
+                    fields = MyReader.ReadFields()
+                    lineCount += 1
+                    ' The first parsed line is the header, matching what CountRecords takes off.
+                    If lineCount = 1 Then
+                        'Do not load header line
+                    Else
+                        UpdateDB(fields)
+                    End If
+                Loop
+            End Using
+        Finally
+            ' Closed even when a row fails, so that the next Open finds it closed.
+            cnn1.Close()
+        End Try
 
-        cnn1.Close()
         ssProgressBar.Value = ssProgressBar.Maximum
         Me.Cursor = Cursors.Default
         ssStatus.Text = "Import Successful"
@@ -427,10 +431,11 @@ Public Class frmImport
       
         Dim FS As System.IO.FileStream = New System.IO.FileStream(csvFilename, IO.FileMode.Create)
         Dim sw As System.IO.StreamWriter = New System.IO.StreamWriter(FS)
-        For i As Integer = 0 To g_iImportFieldCnt
+        For i As Integer = 0 To g_iImportFieldCnt - 1
             ImportSS += g_strImportFields(i) + ","
         Next
-        sw.Write(ImportSS + ControlChars.CrLf)
+        ' The last comma is dropped, as in the rejected rows.
+        sw.Write(ImportSS.Substring(0, ImportSS.Length - 1) + ControlChars.CrLf)
 
         Try
             ImportSS = ""
@@ -540,14 +545,15 @@ Public Class frmImport
                 End If
 
                 arCID.Add(CID)
-                arAddr1.Add(addr1Str)
-                arAddr2.Add(addr2Str)
-                arAddr3.Add(addr3Str)
+                arAddr1.Add(newAddr1Str)
+                arAddr2.Add(newAddr2Str)
+                arAddr3.Add(newAddr3Str)
             End While
 
             dr.Close()
         Catch ex As Exception
-
+            g_Error.DBErrorMsg("Failure to load contact address lines", Command.CommandText, ex)
+            Exit Sub
         Finally
             cnn1.Close()
         End Try
@@ -567,7 +573,7 @@ Public Class frmImport
                 Command.CommandText = "UPDATE Companies SET "
                 Command.CommandText &= "CBusinessAddress1 = '" & Trim(DBValueCheck(addrB1)) & "',"
                 Command.CommandText &= "CBusinessAddress2 = '" & Trim(DBValueCheck(addrB2)) & "',"
-                Command.CommandText &= "CBusinessAddress3 = '" & Trim(DBValueCheck(addrB3)) & "'"
+                Command.CommandText &= "CBusinessAddress3 = '" & Trim(DBValueCheck(addrB3)) & "',"
                 'Remove trailing comma
                 Command.CommandText = Command.CommandText.Substring(0, Command.CommandText.Length - 1)
 
@@ -578,7 +584,7 @@ Public Class frmImport
 
             Next
         Catch ex As Exception
-
+            g_Error.DBErrorMsg("Failure to update contact address lines", Command.CommandText, ex)
         Finally
             cnn1.Close()
         End Try
@@ -622,8 +628,9 @@ Public Class frmImport
             cmd1.CommandText = "INSERT INTO Contacts ("
             cmd1.Parameters.Clear()
 
-            ReDim arIndex(UBound(pfields, 1) + 1)
-            ReDim arDbtypes(UBound(pfields, 1) + 1)
+            ' One slot for each heading's combo, which a short row may have fewer fields than.
+            ReDim arIndex(g_iImportFieldCnt)
+            ReDim arDbtypes(g_iImportFieldCnt)
             idx = 0
             dbid = 0 'Field index to DB to load for user field, not reported i.e. start at zero
             iCompanyFieldIdX = -1
@@ -672,13 +679,14 @@ Public Class frmImport
             firstname = ""
             surname = ""
 
-            If iCompanyFieldIdX <> -1 Then
+            ' A short row may lack the mapped column, as in the values below.
+            If iCompanyFieldIdX <> -1 And iCompanyFieldIdX <= UBound(pfields, 1) Then
                 companyname = pfields(iCompanyFieldIdX)
             End If
-            If iFirstNameIndex <> -1 Then
+            If iFirstNameIndex <> -1 And iFirstNameIndex <= UBound(pfields, 1) Then
                 firstname = pfields(iFirstNameIndex)
             End If
-            If iLastNameIndex <> -1 Then
+            If iLastNameIndex <> -1 And iLastNameIndex <= UBound(pfields, 1) Then
                 surname = pfields(iLastNameIndex)
             End If
 

@@ -121,9 +121,8 @@ Public Class frmMenu
         Dim strOldDB As String, strOldFolder As String
         Dim OldConnection As OleDbConnection
         'Choose database
-        OpenFileDialog1.ShowDialog()
-        ' The dialog result is not checked, so an empty FileName is what signals cancel here.
-        If OpenFileDialog1.FileName = "" Then
+        ' FileName keeps an earlier choice, so Cancel is told by the dialog's result.
+        If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.Cancel Or OpenFileDialog1.FileName = "" Then
             'They chose cancel
             ssStatus.Text = "Database not changed"
             Exit Sub
@@ -180,7 +179,7 @@ Public Class frmMenu
         If SaveFileDialog1.ShowDialog = Windows.Forms.DialogResult.Cancel Then Exit Sub
         ' The header's column order must match the field order written in the loop below. The
         ' three user columns take the text boxes' current text, even if it is unsaved.
-        strHeader = "First Name, Last Name,Company,Job Title,1st Business Email,Web Page,Business Tel,Mobile,Fax No,Business Address 1,Business Address 2,Business Address 3,Business Address 4,Business Address 5,Business Address 6,Business Postcode,Home Email,Home Tel," & tbUser1.Text & "," & tbUser2.Text & "," & tbUser3.Text & ",Notes"
+        strHeader = "First Name, Last Name,Company,Job Title,1st Business Email,Web Page,Business Tel,Mobile,Fax No,Business Address 1,Business Address 2,Business Address 3,Business Address 4,Business Address 5,Business Address 6,Business Postcode,Home Email,Home Tel," & FormatForCSV(tbUser1.Text) & "," & FormatForCSV(tbUser2.Text) & "," & FormatForCSV(tbUser3.Text) & ",Notes"
         'Write out export
         My.Computer.FileSystem.WriteAllText(SaveFileDialog1.FileName, strHeader & vbNewLine, False)
         'Open Database
@@ -218,13 +217,15 @@ Public Class frmMenu
                 strOutput = strOutput & FormatForCSV(Trim(dr(dr.GetOrdinal("CUser1")).ToString)) & ","
                 strOutput = strOutput & FormatForCSV(Trim(dr(dr.GetOrdinal("CUser2")).ToString)) & ","
                 strOutput = strOutput & FormatForCSV(Trim(dr(dr.GetOrdinal("CUser3")).ToString)) & ","
-                strOutput = strOutput & FormatForCSV(Trim(dr(dr.GetOrdinal("CNotes")).ToString)) & ","
+                strOutput = strOutput & FormatForCSV(Trim(dr(dr.GetOrdinal("CNotes")).ToString))
                 'Write it
                 My.Computer.FileSystem.WriteAllText(SaveFileDialog1.FileName, strOutput & vbNewLine, True)
             Loop
             dr.Close()
         Catch ex As Exception
             g_Error.DBErrorMsg("Failure to export contacts", cmd.CommandText, ex)
+            ' Neither the count nor the partial file is offered as an export.
+            Exit Sub
         Finally
             ' The connection is closed even if the export fails partway. Rows already appended
             ' stay in the file.
@@ -277,7 +278,8 @@ Public Class frmMenu
     ''' <summary>
     ''' Numbers are written as ="value" so a spreadsheet keeps them as text and leading zeros
     ''' survive. For example, 01234567 becomes ="01234567", but 01234 567 has an inner space and
-    ''' becomes "01234 567". Anything else is just wrapped in double quotes.
+    ''' becomes "01234 567". Anything else is wrapped in double quotes, with its own double quotes
+    ''' doubled.
     ''' </summary>
     Private Function FormatForCSV(ByVal inp As String) As String
         Dim strOutput As String
@@ -293,7 +295,7 @@ Public Class frmMenu
             strOutput = "=""" & Trim(inp) & """"
         Else
             'put it in commas 
-            strOutput = """" & Trim(inp) & """"
+            strOutput = """" & Trim(inp).Replace("""", """""") & """"
         End If
         FormatForCSV = strOutput
     End Function

@@ -120,6 +120,46 @@ Public Class ContactsTests
     End Sub
 
     <Fact>
+    Public Sub FailuresToSaveDeleteOrFileAContactSaveOrRemoveNothingWrong()
+        Using ui As New Ui
+            Dim db As String = ThreeContacts(ui)
+            ' A file where the documents folder should be, so it cannot be made.
+            File.WriteAllText(Path.Combine(ui.Folder, "Files"), "")
+            Ui.Settings.SortOrder = "1"
+            Dim main As Contacts = ui.Start(db)
+            ui.Answer("Failure to create system document folder", DialogResult.OK)
+            Ui.Raise(main, "OnDragDrop", Ui.FileDrop(Path.Combine(ui.Folder, "BraviVik.mdb")))
+            Assert.Contains("Failure to create system document folder", ui.Seen)
+
+            ' Delete after Add: the new contact has no record, and the one still selected stays.
+            main.btnAdd.PerformClick()
+            main.btnDelete.PerformClick()
+            Assert.Equal(3, main.lvContacts.Items.Count)
+            Assert.Equal(3L, Ui.Query(db, "SELECT COUNT(*) FROM Contacts"))
+
+            Ui.Query(db, "CREATE TRIGGER refuse BEFORE INSERT ON Contacts BEGIN SELECT RAISE(ABORT, 'refused'); END")
+            main.tbFirstName.Text = "Bob"
+            ui.Answer("Database error", DialogResult.OK)
+            main.btnUpdate.PerformClick()
+            Assert.Contains("Database error", ui.Seen)
+            Assert.True(main.ChangeMade)
+            Assert.NotEqual("Contact has been updated", main.ssStatus.Text)
+        End Using
+        Using ui As New Ui
+            ' Add after the last contact was deleted saves the contact typed in as a new one.
+            Dim db As String = ui.NewDatabase()
+            Ui.Query(db, "INSERT INTO Contacts (CFirstName) VALUES ('Ada')")
+            Dim main As Contacts = ui.Start(db)
+            ui.Answer("Delete contact?", DialogResult.Yes)
+            main.btnDelete.PerformClick()
+            main.tbFirstName.Text = "Bob"
+            ui.Answer("Contact updated", DialogResult.Yes)
+            main.btnAdd.PerformClick()
+            Assert.Equal("Bob", Ui.Query(db, "SELECT CFirstName FROM Contacts"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ChangesAreNotLostWhenLeavingAddingOrClosing()
         Using ui As New Ui
             Dim db As String = ThreeContacts(ui)

@@ -33,7 +33,7 @@ Public Class ImportTests
             Dim db As String = ui.NewDatabase()
             Ui.Query(db, "INSERT INTO Contacts (CFirstName) VALUES ('Ada')")
             Dim main As Contacts = ui.Start(db)
-            Dim file As String = Csv(ui, "First Name,Surname,Company,Mobile", "Joan,Clarke,Bletchley,07000", ",,,", "Tim,Berners-Lee,CERN,")
+            Dim file As String = Csv(ui, "First Name,Surname,Company,Mobile", "Joan,Clarke,Bletchley,07000", ",,,", "Tim,Berners-Lee,CERN,", "Alan")
             Dim maps() As String = Nothing, first() As String = Nothing, second() As String = Nothing
             ui.AnswerFile("Select file to import", file)
             ui.Answer("Import from Comma", Sub(f)
@@ -58,11 +58,11 @@ Public Class ImportTests
             Assert.Equal({"CFirstName", "", "CCompany", "CMobileNo"}, maps)
             Assert.Equal({"Joan", "Clarke", "Bletchley", "07000"}, first)
             Assert.Equal({"", "", "", ""}, second)
-            Assert.Contains("2 of 3 data records imported successfully with 1 blank records", ui.Seen)
+            Assert.Contains("3 of 4 data records imported successfully with 1 blank records", ui.Seen)
             Assert.Equal("07000", Ui.Query(db, "SELECT CMobileNo FROM Contacts WHERE CFirstName = 'Joan'"))
             Assert.Equal(0L, Ui.Query(db, "SELECT COUNT(*) FROM Contacts WHERE CLastName IS NOT NULL AND CLastName <> ''"))
-            Assert.Equal(2L, Ui.Query(db, "SELECT COUNT(*) FROM Notes WHERE NDetail = 'Contact record imported'"))
-            Assert.Equal({"Ada", "Joan", "Tim"}, Ui.Texts(main.lvContacts, 1))
+            Assert.Equal(3L, Ui.Query(db, "SELECT COUNT(*) FROM Notes WHERE NDetail = 'Contact record imported'"))
+            Assert.Equal({"Ada", "Alan", "Joan", "Tim"}, Ui.Texts(main.lvContacts, 1))
         End Using
     End Sub
 
@@ -115,7 +115,7 @@ Public Class ImportTests
             import.btnImport.PerformClick()
             Ui.Pump()
             Assert.Contains(ui.Seen, Function(t) t.StartsWith("2 of 4 data records imported successfully with 1 blank records. However 1 record(s) was rejected."))
-            Assert.Equal({"First Name,Last Name,,", """Reject"",""Me"""}, File.ReadAllLines(rejects))
+            Assert.Equal({"First Name,Last Name", """Reject"",""Me"""}, File.ReadAllLines(rejects))
             Assert.Equal(2L, Ui.Query(db, "SELECT COUNT(*) FROM Contacts"))
             Assert.True(import.IsDisposed)
         End Using

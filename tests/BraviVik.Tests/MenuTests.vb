@@ -56,7 +56,9 @@ Public Class MenuTests
     <Fact>
     Public Sub ExportWritesEveryContactKeepingLeadingZeros()
         Using ui As New Ui
-            Dim main As Contacts = ui.Start(TwoContacts(ui))
+            Dim db As String = TwoContacts(ui)
+            Ui.Query(db, "UPDATE Contacts SET CNotes = 'say ""hi""' WHERE CFirstName = 'Grace'")
+            Dim main As Contacts = ui.Start(db)
             Dim csv As String = Path.Combine(ui.Folder, "out.csv")
             ui.AnswerFile("Export", csv)
             ui.Answer("Open file", DialogResult.No)
@@ -72,6 +74,7 @@ Public Class MenuTests
             Assert.StartsWith("""Ada"",""Lovelace"",""Engines"",", lines(1))
             Assert.Contains(",=""01234567"",", lines(1))
             Assert.Contains(",""01234 567"",", lines(2))
+            Assert.EndsWith(",""say """"hi""""""", lines(2))
         End Using
     End Sub
 
