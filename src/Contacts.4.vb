@@ -465,10 +465,13 @@ Partial Public Class Contacts
             'Convert to icon
             Dim CurrentIcon As Icon = Icon.FromHandle(CType(sh.hIcon, System.IntPtr))
             SmallImageList1.Images.Add(CurrentIcon)
+            ' The image list keeps its own copy, so the shell's handle is released.
+            DestroyIcon(sh.hIcon)
 
             icon_hei = SHGetFileInfo(sFile, 0, sh, Marshal.SizeOf(sh), SHGFI_ICON)
             CurrentIcon = Icon.FromHandle(CType(sh.hIcon, System.IntPtr))
             LargeImageList1.Images.Add(CurrentIcon)
+            DestroyIcon(sh.hIcon)
 
             lvDocuments.SmallImageList = SmallImageList1
             lvDocuments.LargeImageList = LargeImageList1

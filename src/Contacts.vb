@@ -80,6 +80,7 @@ Partial Class Contacts
     ''' DestroyIcon, or icon handles leak.
     ''' </summary>
     Private Declare Ansi Function SHGetFileInfo Lib "shell32.dll" (ByVal pszPath As String, ByVal dwFileAttributes As Integer, ByRef psfi As SHFILEINFO, ByVal cbFileInfo As Integer, ByVal uFlags As Integer) As IntPtr
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
 
     ''' <summary>
     ''' InitializeComponent creates every control declared above. Code added here must come after
