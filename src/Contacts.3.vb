@@ -176,7 +176,8 @@ Partial Public Class Contacts
           HighlightContact(ContactID)
           Exit Sub
         End If
-        UpdateContact(ContactID)
+        ' A contact without a record yet is inserted.
+        If IsNumeric(ContactID) Then UpdateContact(ContactID) Else InsertContact()
         ContactID = PunchOut
         LoadSearchContacts()
       End If
@@ -206,7 +207,8 @@ Partial Public Class Contacts
           MessageBox.Show("Contact must have either a 'First Name', 'Last Name' or a 'Company'", "Contact incomplete", System.Windows.Forms.MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
           Exit Sub
         End If
-        UpdateContact(ContactID)
+        ' A contact without a record yet is inserted.
+        If IsNumeric(ContactID) Then UpdateContact(ContactID) Else InsertContact()
       End If
       ' Reloads from the database, so an answer of No throws away the edits shown on the form.
       LoadContact(ContactID)

@@ -752,7 +752,7 @@ Public Class frmImport
                 For i = 0 To UBound(pfields, 1)
                     ' For example, fields a and b are rebuilt as "a","b". The row has at least one
                     ' field here because it was non-blank.
-                    ss1 &= Chr(34) & pfields(i) & Chr(34) & ","
+                    ss1 &= Chr(34) & pfields(i).Replace(Chr(34), Chr(34) & Chr(34)) & Chr(34) & ","
                 Next
                 ss1 = ss1.Substring(0, (ss1.Length - 1))
                 g_errorRecs.Add(ss1)

@@ -120,7 +120,7 @@ Public Class ContactsTests
     End Sub
 
     <Fact>
-    Public Sub FailuresToSaveDeleteOrFileAContactSaveOrRemoveNothingWrong()
+    Public Sub ContactsWithoutARecordAndFailedSavesOrFoldersLoseNothing()
         Using ui As New Ui
             Dim db As String = ThreeContacts(ui)
             ' A file where the documents folder should be, so it cannot be made.
@@ -146,9 +146,11 @@ Public Class ContactsTests
             Assert.NotEqual("Contact has been updated", main.ssStatus.Text)
         End Using
         Using ui As New Ui
-            ' Add after the last contact was deleted saves the contact typed in as a new one.
+            ' A contact typed in without a record is inserted when Add, another contact or the
+            ' menu saves it: Bob after the last contact was deleted, Cy and Di after Add.
             Dim db As String = ui.NewDatabase()
             Ui.Query(db, "INSERT INTO Contacts (CFirstName) VALUES ('Ada')")
+            Ui.Settings.SortOrder = "1"
             Dim main As Contacts = ui.Start(db)
             ui.Answer("Delete contact?", DialogResult.Yes)
             main.btnDelete.PerformClick()
@@ -156,6 +158,17 @@ Public Class ContactsTests
             ui.Answer("Contact updated", DialogResult.Yes)
             main.btnAdd.PerformClick()
             Assert.Equal("Bob", Ui.Query(db, "SELECT CFirstName FROM Contacts"))
+
+            main.tbFirstName.Text = "Cy"
+            ui.Answer("Contact has changed", DialogResult.Yes)
+            Ui.ClickItem(main.lvContacts, "Bob")
+            main.btnAdd.PerformClick()
+            main.tbFirstName.Text = "Di"
+            ui.Answer("Changes made to contact", DialogResult.Yes)
+            ui.Answer("BraviVik: Menu", Sub(f) f.Close())
+            main.btnMenu.PerformClick()
+            Ui.Pump()
+            Assert.Equal(3L, Ui.Query(db, "SELECT COUNT(*) FROM Contacts WHERE CFirstName IN ('Bob', 'Cy', 'Di')"))
         End Using
     End Sub
 
