@@ -242,9 +242,6 @@ Partial Public Class Contacts
 
     End Sub
 
-#Region "CallbackEvents"
-#End Region
-
     Public Property DocFolder() As String
         'DocFolder is the system folder for stroing document for the contacts/cases/items
         Get

@@ -5,13 +5,6 @@ Imports Telerik.WinControls.UI
 Partial Public Class Contacts
   Inherits Telerik.WinControls.UI.RadForm
 
-#Region "Contacts.vb declares"
-#End Region
-
-#Region "Control declares"
-#End Region
-
-
 #Region "Contact detail handling"
 
   Public Sub ClearNotes()
