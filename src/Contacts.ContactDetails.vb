@@ -91,8 +91,8 @@ Partial Public Class Contacts
   End Sub
 
   Private Sub lvContacts_ColumnClick(sender As Object, e As ColumnClickEventArgs) Handles lvContacts.ColumnClick
-    ' The direction flips on every header click, whatever the column. m_sortdir starts empty, so
-    ' the first click sorts DESC.
+    ' The direction flips on every header click, whatever the column. m_sortdir starts as "ASC",
+    ' so the first click sorts DESC.
     If m_sortdir = "DESC" Then
       m_sortdir = "ASC"
     Else
@@ -105,31 +105,31 @@ Partial Public Class Contacts
 
     'Set the correct sort field
     Select Case so
-      Case = enumSortOrder.FirstNameLastName  '=0 sort on first name, last name, company
-        ' Field numbers: 0 is last name, 1 is first name, 2 is company. Clicking any other column
-        ' keeps the previous field.
+      Case = enumSortOrder.LastFirstCompany  '=0 sort on last name, first name, company
+        ' Field numbers, as in m_sortfield: 0 is first name, 1 is last name, 2 is company.
+        ' Clicking any other column keeps the previous field.
         Select Case e.Column
-          Case 0 : m_sortfieldNo = 1 'first name
-          Case 1 : m_sortfieldNo = 0 'Last name
+          Case 0 : m_sortfieldNo = 1 'last name
+          Case 1 : m_sortfieldNo = 0 'first name
           Case 2 : m_sortfieldNo = 2 'company
         End Select
-      Case = enumSortOrder.LastNameFirstName  '=1 sort on last name, first name, company
+      Case = enumSortOrder.FirstLastCompany  '=1 sort on first name, last name, company
         Select Case e.Column
-          Case 0 : m_sortfieldNo = 0 'Last name
-          Case 1 : m_sortfieldNo = 1 'first name
+          Case 0 : m_sortfieldNo = 0 'first name
+          Case 1 : m_sortfieldNo = 1 'last name
           Case 2 : m_sortfieldNo = 2 'company
         End Select
-      Case = enumSortOrder.CompanyFirstNameSurname
+      Case = enumSortOrder.CompanyLastFirst
         Select Case e.Column
           Case 0 : m_sortfieldNo = 2 'company
-          Case 1 : m_sortfieldNo = 1 'first name
-          Case 2 : m_sortfieldNo = 0 'Last name
+          Case 1 : m_sortfieldNo = 1 'last name
+          Case 2 : m_sortfieldNo = 0 'first name
         End Select
-      Case = enumSortOrder.CompanyLastNameFirstName
+      Case = enumSortOrder.CompanyFirstLast
         Select Case e.Column
           Case 0 : m_sortfieldNo = 2 'company
-          Case 1 : m_sortfieldNo = 0 'Last name
-          Case 2 : m_sortfieldNo = 1 'first name
+          Case 1 : m_sortfieldNo = 0 'first name
+          Case 2 : m_sortfieldNo = 1 'last name
         End Select
     End Select
 

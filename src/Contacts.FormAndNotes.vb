@@ -290,19 +290,19 @@ Partial Public Class Contacts
         Dim sortorder As enumSortOrder
         sortorder = My.Settings.SortOrder
         Select Case sortorder
-            Case enumSortOrder.firstlast
+            Case enumSortOrder.LastFirstCompany
                 lvContacts.Columns.Add("Last Name", 100, HorizontalAlignment.Left)
                 lvContacts.Columns.Add("First Name", 100, HorizontalAlignment.Left)
                 lvContacts.Columns.Add("Company", 110, HorizontalAlignment.Left)
-            Case enumSortOrder.lastfirst
+            Case enumSortOrder.FirstLastCompany
                 lvContacts.Columns.Add("First Name", 100, HorizontalAlignment.Left)
                 lvContacts.Columns.Add("Last Name", 100, HorizontalAlignment.Left)
                 lvContacts.Columns.Add("Company", 110, HorizontalAlignment.Left)
-            Case enumSortOrder.comanylastfirst
+            Case enumSortOrder.CompanyLastFirst
                 lvContacts.Columns.Add("Company", 110, HorizontalAlignment.Left)
                 lvContacts.Columns.Add("Last Name", 100, HorizontalAlignment.Left)
                 lvContacts.Columns.Add("First Name", 100, HorizontalAlignment.Left)
-            Case enumSortOrder.companyfirstlast
+            Case enumSortOrder.CompanyFirstLast
                 lvContacts.Columns.Add("Company", 110, HorizontalAlignment.Left)
                 lvContacts.Columns.Add("First Name", 100, HorizontalAlignment.Left)
                 lvContacts.Columns.Add("Last Name", 100, HorizontalAlignment.Left)
@@ -331,19 +331,19 @@ Partial Public Class Contacts
                 lastname = Trim(result(result.GetOrdinal("CLastName")).ToString)
                 company = Trim(result(result.GetOrdinal("CCompany")).ToString)
                 Select Case sortorder
-                    Case enumSortOrder.firstlast
+                    Case enumSortOrder.LastFirstCompany
                         lvwx2.Text = lastname
                         lvwx2.SubItems.Add(firstname)
                         lvwx2.SubItems.Add(company)
-                    Case enumSortOrder.lastfirst
+                    Case enumSortOrder.FirstLastCompany
                         lvwx2.Text = firstname
                         lvwx2.SubItems.Add(lastname)
                         lvwx2.SubItems.Add(company)
-                    Case enumSortOrder.comanylastfirst
+                    Case enumSortOrder.CompanyLastFirst
                         lvwx2.Text = company
                         lvwx2.SubItems.Add(lastname)
                         lvwx2.SubItems.Add(firstname)
-                    Case enumSortOrder.companyfirstlast
+                    Case enumSortOrder.CompanyFirstLast
                         lvwx2.Text = company
                         lvwx2.SubItems.Add(firstname)
                         lvwx2.SubItems.Add(lastname)

@@ -1,19 +1,11 @@
 Imports System.Runtime.InteropServices
 
-''' <summary>The search list's order; each value goes by the names its callers use
-''' (names differ only in case are one name in VB).</summary>
+''' <summary>The search list's order: its columns, as the menu's radio buttons name them.</summary>
 Public Enum enumSortOrder
-    firstlast = 0
-    FirstNameLastName = 0
     LastFirstCompany = 0
-    lastfirst = 1
-    LastNameFirstName = 1
     FirstLastCompany = 1
-    comanylastfirst = 2
-    CompanyFirstNameSurname = 2
     CompanyLastFirst = 2
-    companyfirstlast = 3
-    CompanyLastNameFirstName = 3
+    CompanyFirstLast = 3
 End Enum
 
 Public Enum enumSortColumn
