@@ -151,7 +151,7 @@ Partial Public Class Contacts
   End Sub
 
   Private Sub lvContacts_SelectionChanged()
-    Dim Resp As DialogResult, PunchOut As String
+    Dim Resp As DialogResult, SelectedID As String
     If lvContacts.SelectedItems.Count = 0 Then Exit Sub
     ' Clicking the contact already loaded does nothing, so it is not reloaded and the save prompt
     ' does not appear again.
@@ -161,7 +161,7 @@ Partial Public Class Contacts
       If Resp = Windows.Forms.DialogResult.Yes Then
         ' Reads the clicked contact's ID before saving, because UpdateContact reloads the list and
         ' the selection may change.
-        PunchOut = lvContacts.SelectedItems(0).Tag
+        SelectedID = lvContacts.SelectedItems(0).Tag
         ' A contact needs at least one of first name, last name or company. If all are blank, the
         ' save is refused, the list goes back to the current contact and ChangeMade stays set.
         If Trim(tbFirstName.Text) = "" And Trim(tbLastName.Text) = "" And Trim(tbCompany.Text) = "" Then
@@ -171,7 +171,7 @@ Partial Public Class Contacts
         End If
         ' A contact without a record yet is inserted.
         If IsNumeric(ContactID) Then UpdateContact(ContactID) Else InsertContact()
-        ContactID = PunchOut
+        ContactID = SelectedID
         LoadSearchContacts()
       End If
       ' Cancel keeps the current contact and moves the list highlight back to it, so the list
@@ -231,7 +231,6 @@ Partial Public Class Contacts
     Dim cmd As New OleDbCommand
     cmd.Connection = cnn1
     cmd.CommandText = "SELECT * FROM Contacts WHERE CID = " & cid
-    Dim cnt As Integer = 0
     Dim reader As OleDbDataReader
     Try
       reader = cmd.ExecuteReader
@@ -322,7 +321,6 @@ Partial Public Class Contacts
     Dim cmd As New OleDbCommand
     cmd.Connection = cnn1
     cmd.CommandText = "SELECT * FROM UserFields WHERE UFID = 1"
-    Dim cnt As Integer = 0
     Try
       Dim reader As OleDbDataReader = cmd.ExecuteReader
 

@@ -189,12 +189,12 @@ Partial Public Class Contacts
         DBDeleteRecords("Contacts", "CID = " & ContactID)
         ssStatus.Text = "Contact Deleted"
 
-        ' SelIndex ends as the tag of the item just before the deleted contact. If the deleted
+        ' SelectID ends as the tag of the item just before the deleted contact. If the deleted
         ' contact was first, it stays empty.
-        Dim SelIndex As String = ""
-        For Each tbRecord As ListViewItem In lvContacts.Items
-            If tbRecord.Tag = ContactID Then : Exit For
-            Else : SelIndex = tbRecord.Tag
+        Dim SelectID As String = ""
+        For Each lvRecord As ListViewItem In lvContacts.Items
+            If lvRecord.Tag = ContactID Then : Exit For
+            Else : SelectID = lvRecord.Tag
             End If
         Next
 
@@ -202,7 +202,7 @@ Partial Public Class Contacts
         lvContacts.Items.Remove(lvContacts.SelectedItems(0))
 
         ' With no earlier neighbour, selection moves to the first remaining contact.
-        If SelIndex = "" Then
+        If SelectID = "" Then
             'Select the first one
             If lvContacts.Items.Count > 0 Then
                 lvContacts.Items.Item(0).Selected = True
@@ -212,16 +212,16 @@ Partial Public Class Contacts
             End If
         End If
 
-        For Each tbRecord As ListViewItem In lvContacts.Items
-            If tbRecord.Tag = SelIndex Then
-                tbRecord.Selected = True
+        For Each lvRecord As ListViewItem In lvContacts.Items
+            If lvRecord.Tag = SelectID Then
+                lvRecord.Selected = True
                 Exit For
             End If
         Next
 
         ' If the list is now empty, ContactID becomes an empty string and nothing is loaded, so
         ' the next save inserts.
-        ContactID = SelIndex
+        ContactID = SelectID
         If IsNumeric(ContactID) Then
             LoadContact(ContactID)
         End If
@@ -441,32 +441,32 @@ Partial Public Class Contacts
         nIndex = 0
         LargeImageList1.Images.Clear()
         SmallImageList1.Images.Clear()
-        Dim iCount As Integer = 0, arFiles As New ArrayList
+        Dim arFiles As New ArrayList
 
         'Get the files in the folder
         For Each sFile As String In My.Computer.FileSystem.GetFiles(sFolder)
 
             'Grab the main icon index for the extension
             Dim sh As New SHFILEINFO
-            Dim type_hei As IntPtr
-            Dim icon_hei As IntPtr
+            Dim hImgSmall As IntPtr
+            Dim hImgLarge As IntPtr
 
             ' Pre-sizes the strings to 260 and 80 characters, the lengths of the SHFILEINFO name
             ' fields.
             sh.szDisplayName = New String(CType(vbNullChar, Char), 260)
             sh.szTypeName = New String(CType(vbNullChar, Char), 80)
-            ' With SHGFI_SMALLICON, hIcon holds the small icon. The call at 419 without it returns
+            ' With SHGFI_SMALLICON, hIcon holds the small icon. The call below without it returns
             ' the large icon into the same structure.
-            type_hei = SHGetFileInfo(sFile, 0, sh, Marshal.SizeOf(sh), ShellFileInfoFlags.SHGFI_SMALLICON Or ShellFileInfoFlags.SHGFI_ICON)
+            hImgSmall = SHGetFileInfo(sFile, 0, sh, Marshal.SizeOf(sh), ShellFileInfoFlags.SHGFI_SMALLICON Or ShellFileInfoFlags.SHGFI_ICON)
 
             'Convert to icon
-            Dim CurrentIcon As Icon = Icon.FromHandle(CType(sh.hIcon, System.IntPtr))
+            Dim CurrentIcon As Icon = Icon.FromHandle(sh.hIcon)
             SmallImageList1.Images.Add(CurrentIcon)
             ' The image list keeps its own copy, so the shell's handle is released.
             DestroyIcon(sh.hIcon)
 
-            icon_hei = SHGetFileInfo(sFile, 0, sh, Marshal.SizeOf(sh), SHGFI_ICON)
-            CurrentIcon = Icon.FromHandle(CType(sh.hIcon, System.IntPtr))
+            hImgLarge = SHGetFileInfo(sFile, 0, sh, Marshal.SizeOf(sh), SHGFI_ICON)
+            CurrentIcon = Icon.FromHandle(sh.hIcon)
             LargeImageList1.Images.Add(CurrentIcon)
             DestroyIcon(sh.hIcon)
 
@@ -480,7 +480,6 @@ Partial Public Class Contacts
             arFiles.Add(My.Computer.FileSystem.GetName(sFile))
 
             nIndex += 1
-            iCount += 1
         Next
 
         lvDocuments.ResumeLayout()

@@ -316,7 +316,6 @@ Partial Public Class Contacts
 
         query.CommandText = "SELECT * FROM Contacts ORDER BY " & m_sortfield(m_sortfieldNo) & " " & m_sortdir
 
-        Dim count As Integer = 0
         Dim result As OleDb.OleDbDataReader
         Try
             result = query.ExecuteReader
@@ -508,7 +507,6 @@ Partial Public Class Contacts
         ' empty or non-numeric CID.
         query.Parameters.AddWithValue("@NCID", Val(CID))
 
-        Dim counter As Integer = 0
         Dim result As OleDb.OleDbDataReader
         Try
             result = query.ExecuteReader
